@@ -105,6 +105,7 @@ Partial Class frm_main
         Me.Panel1.Controls.Add(Me.Button2)
         Me.Panel1.Controls.Add(Me.Button6)
         Me.Panel1.Controls.Add(Me.Button1)
+        Me.Panel1.Controls.Add(Me.bottuntypelist)
         Me.Panel1.Location = New System.Drawing.Point(0, -1)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(295, 678)
@@ -126,7 +127,7 @@ Partial Class frm_main
         Me.bottuntypelist.BackColor = System.Drawing.SystemColors.MenuHighlight
         Me.bottuntypelist.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.bottuntypelist.Controls.Add(Me.Button3)
-        Me.bottuntypelist.Location = New System.Drawing.Point(12, 9)
+        Me.bottuntypelist.Location = New System.Drawing.Point(12, 10)
         Me.bottuntypelist.Name = "bottuntypelist"
         Me.bottuntypelist.Size = New System.Drawing.Size(270, 435)
         Me.bottuntypelist.TabIndex = 3
@@ -315,7 +316,6 @@ Partial Class frm_main
         Me.Controls.Add(Me.msg2)
         Me.Controls.Add(Me.msg1)
         Me.Controls.Add(Me.timer_Label)
-        Me.Controls.Add(Me.bottuntypelist)
         Me.Controls.Add(Me.next_btn)
         Me.Controls.Add(Me.prev_btn)
         Me.Controls.Add(Me.infotext)

@@ -1,0 +1,15 @@
+CREATE TABLE user_table (id COUNTER, user_id TEXT(50) UNIQUE, user_name TEXT(100), card_id TEXT(50), user_address TEXT(255), user_telephone TEXT(50), group_name TEXT(100), user_enable INTEGER, mail_address TEXT(255), mail_enable INTEGER, message TEXT(255), bikou TEXT(255));
+CREATE TABLE group_table (ID COUNTER, user_group TEXT(100));
+CREATE TABLE bottun_type (ID COUNTER, bottun_name TEXT(50), discription TEXT(255));
+CREATE TABLE rireki_table (id COUNTER, user_id TEXT(50), user_name TEXT(100), stamp_type TEXT(50), stamp_date DATETIME, stamp_id TEXT(50));
+CREATE TABLE config_table (ID INTEGER, mail_flg INTEGER, nocard_btn_flg INTEGER, from_add TEXT(255), host TEXT(255), port TEXT(10), username TEXT(255), pass TEXT(255), admin_pass TEXT(255), admin_address TEXT(255), weather_area TEXT(50));
+CREATE TABLE weather_area (ID COUNTER, area TEXT(50), area_no TEXT(10));
+INSERT INTO config_table (ID, mail_flg, nocard_btn_flg, from_add, host, port, username, pass, admin_pass, admin_address, weather_area) VALUES (1, 0, 1, '', '', '25', '', '', '', '', 'なし');
+INSERT INTO weather_area (area, area_no) VALUES ('なし', '');
+INSERT INTO weather_area (area, area_no) VALUES ('東京', '130010');
+INSERT INTO weather_area (area, area_no) VALUES ('大阪', '270000');
+INSERT INTO weather_area (area, area_no) VALUES ('福岡', '400010');
+INSERT INTO bottun_type (bottun_name, discription) VALUES ('出勤', 'おはようございます');
+INSERT INTO bottun_type (bottun_name, discription) VALUES ('退勤', 'お疲れさまでした');
+INSERT INTO bottun_type (bottun_name, discription) VALUES ('外出', 'いってらっしゃい');
+INSERT INTO group_table (user_group) VALUES ('本社');
