@@ -20,6 +20,7 @@ Public Class Ui
     Private Shared ReadOnly work As New Concurrent.BlockingCollection(Of Action)
 
     Shared Sub New()
+        Environment.SetEnvironmentVariable("FELICA_CARD_FILE", Dir & "card")
         AddHandler Application.ThreadException, Sub(s, e) errors.Add(e.Exception)
         Dim ui As New Thread(Sub()
                                  For Each job In work.GetConsumingEnumerable()
@@ -33,6 +34,7 @@ Public Class Ui
     Public Shared Sub Run(body As Action)
         Microsoft.Data.Sqlite.SqliteConnection.ClearAllPools()
         File.Delete(Dir & "shutai.db")
+        File.Delete(Dir & "card")
         steps.Clear() : handled.Clear() : errors.Clear() : Messages.Clear()
         Dim finished As New ManualResetEventSlim
         work.Add(Sub()
@@ -51,6 +53,11 @@ Public Class Ui
         Assert.True(finished.Wait(120000), "the UI thread hangs")
         If errors.Count > 0 Then Throw New Exception(errors(0).Message, errors(0))
         Assert.Empty(steps)
+    End Sub
+
+    ' Puts a card with this IDm on the stand-in reader.
+    Public Shared Sub PutCard(idm As String)
+        File.WriteAllText(Dir & "card", idm)
     End Sub
 
     ' When a form of type T opens, does act with it.
