@@ -8,8 +8,7 @@ Public Class HistoryTests
         Dim csv = Path.Combine(Path.GetTempPath(), "shutai-history.csv")
         File.Delete(csv)
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    db_Query("INSERT INTO user_table(user_id,user_name,user_enable) VALUES('u1','山田',1),('u2','鈴木',1)", True)
                    Stamp("u1", "山田", "出勤", Today.AddDays(-1).AddHours(9))
                    Stamp("u1", "山田", "退勤", Today.AddDays(-1).AddHours(18))

@@ -21,8 +21,7 @@ Public Class SettingsTests
     Public Sub ScreenOpensOnlyWithTheAdminPassword()
         Ui.Run(Sub()
                    db_Query("UPDATE config_table SET admin_pass = @p0 WHERE ID = 1", True, "secret")
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim opened = 0
                    Ui.OnOpen(Of password)(Sub(f)
                                               f.admin_pass.Text = "wrong"
@@ -46,8 +45,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub AddMemberSavesAndRefusesMissingOrTakenIds()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    OpenSettings(main, Sub(s)
                                           Ui.OnOpen(Of entry)(Sub(f)
                                                                   Assert.Equal("新規", f.Text)
@@ -82,8 +80,7 @@ Public Class SettingsTests
     Public Sub EditMemberLoadsSavesAndRefusesAnotherMembersCard()
         Ui.Run(Sub()
                    db_Query("INSERT INTO user_table(user_id,user_name,card_id,user_enable,mail_enable) VALUES('u1','山田','AAAA',1,0),('u2','鈴木','BBBB',1,0)", True)
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    OpenSettings(main, Sub(s)
                                           s.user_list.CurrentCell = s.user_list.Rows(1).Cells(0)
                                           Ui.OnOpen(Of entry)(Sub(f)
@@ -108,8 +105,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub AddGroupRefusesEmptyNameAndShowsInTheMemberForm()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim groups As String() = Nothing
                    OpenSettings(main, Sub(s)
                                           Ui.OnOpen(Of grp_entry)(Sub(f)
@@ -132,8 +128,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub AddAndEditStampTypeShowsOnTheMainWindow()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    OpenSettings(main, Sub(s)
                                           Ui.OnOpen(Of triger_entry)(Sub(f)
                                                                          f.entbtn.PerformClick()
@@ -162,8 +157,7 @@ Public Class SettingsTests
         Dim header = "user_id,user_name,card_id,user_address,user_telephone,group_name,user_enable,mail_address,message,bikou"
         Ui.Run(Sub()
                    db_Query("INSERT INTO user_table(user_id,user_name,user_enable) VALUES('u0','前田',1)", True)
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim import = Sub(s As user_settei, lines As String(), overwrite As Boolean)
                                     File.WriteAllLines(csv, lines, Text.Encoding.GetEncoding(932))
                                     Ui.ChooseFile(csv)
@@ -189,8 +183,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub SavedSettingsAreWrittenAndUsedByTheMainWindow()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Assert.True(main.nocard_btns.Visible)
                    OpenSettings(main, Sub(s)
                                           Assert.True(s.nocard_btn_flg.Checked)

@@ -6,8 +6,7 @@ Public Class StampTests
     <Fact>
     Public Sub TypeButtonBecomesTheCurrentType()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim buttons = main.bottuntypelist.Controls.Cast(Of Button).ToList()
                    buttons(1).PerformClick()
                    Assert.Equal({Drawing.Color.LightGray, Drawing.Color.Navy, Drawing.Color.LightGray}, buttons.Select(Function(b) b.BackColor))
@@ -20,8 +19,7 @@ Public Class StampTests
     Public Sub CardStampsAnEnabledMemberOnly()
         Ui.Run(Sub()
                    db_Query("INSERT INTO user_table(user_id,user_name,card_id,user_enable,mail_enable,message) VALUES('u1','山田','0102030405060708',1,0,''),('u2','鈴木','1111111111111111',0,0,''),('u3','佐藤','2222222222222222',1,0,''),('u4','田中','2222222222222222',1,0,''),('u5','高橋','3333333333333333',1,0,'今日も一日')", True)
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim shown As New List(Of String)
                    Dim onScreen = Diagnostics.Stopwatch.StartNew()
                    AddHandler main.msg2.TextChanged, Sub()
@@ -47,8 +45,7 @@ Public Class StampTests
                    For i = 1 To 15
                        db_Query("INSERT INTO user_table(user_id,user_name,user_enable,mail_enable) VALUES(@p0,@p1,@p2,0)", True, "u" & i.ToString("00"), "名前" & i, If(i = 14, 0, 1))
                    Next
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Dim page = Function() main.user_listpanel.Controls.Cast(Of Button).Select(Function(b) b.Tag.ToString).ToArray()
                    main.nocard_btns.PerformClick()
                    Assert.True(main.user_listpanel.Visible)
@@ -77,8 +74,7 @@ Public Class StampTests
     <Fact>
     Public Sub MemberFormReadsTheCardOnTheReader()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    SettingsTests.OpenSettings(main, Sub(s)
                                                         Ui.OnOpen(Of entry)(Sub(f)
                                                                                 Ui.PutCard("0123456789ABCDEF")

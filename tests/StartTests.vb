@@ -2,8 +2,7 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowStartsWithClockVersionAndStampTypes()
         Ui.Run(Sub()
-                   Dim main As New frm_main
-                   main.Show()
+                   Dim main = Ui.Main()
                    Ui.WaitFor(Function() main.timer_Label.Text <> "00:00:00")
                    Assert.Equal(Format(Now, "yyyy年MM月dd日"), main.hiduke_Label.Text)
                    Assert.Matches("^ver\d+\.\d+", main.ver.Text)

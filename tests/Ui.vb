@@ -55,6 +55,15 @@ Public Class Ui
         Assert.Empty(steps)
     End Sub
 
+    ' Opens the main window as the program starts it, once its picture has loaded (Mono loads
+    ' ImageLocation in the background and refuses a second load meanwhile).
+    Public Shared Function Main() As frm_main
+        Dim form As New frm_main
+        form.Show()
+        WaitFor(Function() form.PictureBox2.Image IsNot Nothing)
+        Return form
+    End Function
+
     ' Puts a card with this IDm on the stand-in reader.
     Public Shared Sub PutCard(idm As String)
         File.WriteAllText(Dir & "card", idm)
@@ -103,13 +112,18 @@ Public Class Ui
     End Function
 
     Private Shared Sub Tick(sender As Object, e As EventArgs)
-        handled.RemoveWhere(Function(f) Not f.Visible)
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If handled.Contains(f) Or Not f.Visible Then Continue For
             Dim isBox = boxType.IsInstanceOfType(f)
+            Dim isNext = steps.Count > 0 AndAlso steps.Peek().Key.IsInstanceOfType(f)
+            If Not isBox And Not isNext Then Continue For
+            ' Answered once each time it is shown (My.Forms shows the same instance again).
+            handled.Add(f)
+            Dim forget As EventHandler = Nothing
+            forget = Sub() If Not f.Visible Then handled.Remove(f) : RemoveHandler f.VisibleChanged, forget
+            AddHandler f.VisibleChanged, forget
             If isBox Then Messages.Add(boxType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-            If steps.Count > 0 AndAlso steps.Peek().Key.IsInstanceOfType(f) Then
-                handled.Add(f)
+            If isNext Then
                 Dim nested = StartTimer()
                 Try
                     steps.Dequeue().Value.Invoke(f)
@@ -118,8 +132,7 @@ Public Class Ui
                     f.Close()
                 End Try
                 nested.Dispose()
-            ElseIf isBox Then
-                handled.Add(f)
+            Else
                 f.Controls.OfType(Of Button).First().PerformClick()
             End If
         Next
