@@ -57,7 +57,6 @@ Partial Class maneg
         'Button2
         '
         Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Enabled = False
         Me.Button2.Font = New System.Drawing.Font("Meiryo UI", 12.0!)
         Me.Button2.Location = New System.Drawing.Point(563, 373)
         Me.Button2.Name = "Button2"
