@@ -256,7 +256,7 @@ Public Class frm_main
 
                         ' Any request or parse failure falls to the outer Catch, leaving txt empty
                         ' for this cycle.
-                        Dim json_read = getJson("https://weather.tsukumijima.net/api/forecast?city=" + weather_area_id.ToString)
+                        Dim json_read = getJson(get_ini("Weather", "url") + weather_area_id.ToString)
                         Dim json = Newtonsoft.Json.Linq.JObject.Parse(json_read)
                         Dim now_telop = "-"
                         Dim now_image = ""
