@@ -10,10 +10,13 @@ dotnet build stubs/access -o out/shutai
 gcc -shared -fPIC -o out/shutai/felicalib.dll stubs/felicalib/felicalib.c
 gcc -shared -fPIC -o out/shutai/wininet.dll stubs/wininet/wininet.c
 cp stubs/shutai.exe.config out/shutai/shutai.exe.config
+# Mono names other processes after the runtime's file; a copy of the runtime named after the
+# program lets frm_main.PrevInstance see a second copy as it does on Windows.
+cp -f "$(readlink -f "$(command -v mono)")" out/shutai/shutai
 port=${WEATHER_PORT:-8765}
 sed -i "s|^url=.*|url=http://127.0.0.1:$port/|" out/shutai/shutai.ini
 python3 -m http.server "$port" --bind 127.0.0.1 --directory stubs/weather >/dev/null 2>&1 &
 weather=$!
 trap 'kill $weather' EXIT
 cd out/shutai
-FELICA_CARD_FILE=$top/out/shutai/card PATH="$top/stubs/bin:$PATH" MONO_IOMAP=all mono shutai.exe
+FELICA_CARD_FILE=$top/out/shutai/card PATH="$top/stubs/bin:$PATH" MONO_IOMAP=all ./shutai shutai.exe
