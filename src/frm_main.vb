@@ -228,6 +228,8 @@ Public Class frm_main
             Me.Refresh()
         End If
 
+        ' Mono's Me.Refresh does not paint the child controls; the pending paints are done here.
+        Application.DoEvents()
         Threading.Thread.Sleep(CInt(sleeptime2))
         msg1.Text = ""
         msg2.Text = ""
