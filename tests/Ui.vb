@@ -21,6 +21,7 @@ Public Class Ui
 
     Shared Sub New()
         Environment.SetEnvironmentVariable("FELICA_CARD_FILE", Dir & "card")
+        Environment.SetEnvironmentVariable("ALSA_CONFIG_PATH", Dir & "asound.conf")
         AddHandler Application.ThreadException, Sub(s, e) errors.Add(e.Exception)
         Dim ui As New Thread(Sub()
                                  For Each job In work.GetConsumingEnumerable()
@@ -59,8 +60,10 @@ Public Class Ui
     ' ImageLocation in the background and refuses a second load meanwhile).
     Public Shared Function Main() As frm_main
         Dim form As New frm_main
+        Dim loaded = False
+        AddHandler form.PictureBox2.LoadCompleted, Sub() loaded = True
         form.Show()
-        WaitFor(Function() form.PictureBox2.Image IsNot Nothing)
+        WaitFor(Function() loaded)
         Return form
     End Function
 
