@@ -92,11 +92,8 @@ Module modCommon
     End Function
 
     Public Sub soundstart(file As String)
-        Try
-            Dim player As New System.Media.SoundPlayer(GetAppPath() & file)
-            player.Play()
-        Catch ex As Exception
-        End Try
+        Dim player As New System.Media.SoundPlayer(GetAppPath() & file)
+        player.Play()
     End Sub
 
     '送信できたら "OK"、できなければエラーの内容を返す（attachment が "" なら添付なし）
