@@ -19,4 +19,4 @@ python3 -m http.server "$port" --bind 127.0.0.1 --directory stubs/weather >/dev/
 weather=$!
 trap 'kill $weather' EXIT
 cd out/shutai
-ALSA_CONFIG_PATH=$top/stubs/asound.conf FELICA_CARD_FILE=$top/out/shutai/card PATH="$top/stubs/bin:$PATH" MONO_IOMAP=all ./shutai shutai.exe
+FONTCONFIG_FILE=$top/stubs/fonts.conf ALSA_CONFIG_PATH=$top/stubs/asound.conf FELICA_CARD_FILE=$top/out/shutai/card PATH="$top/stubs/bin:$PATH" MONO_IOMAP=all ./shutai shutai.exe
