@@ -21,17 +21,22 @@ Public Class CsvImport
                     'ステップ１：CSVファイルの内容を二次元ArrayListに格納
                     Dim rec As New ArrayList
                     ' Code page 932 is Shift-JIS.
-                    Dim sr As New Microsoft.VisualBasic.FileIO.TextFieldParser(filename, System.Text.Encoding.GetEncoding(932))
-                    sr.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
-                    sr.Delimiters = New String() {","}
-                    sr.HasFieldsEnclosedInQuotes = True '文字列が"で囲まれているか決定
-                    sr.TrimWhiteSpace = True 'フィールドの前後にある空白を削除するかどうか
+                    Using sr As New Microsoft.VisualBasic.FileIO.TextFieldParser(filename, System.Text.Encoding.GetEncoding(932))
+                        sr.TextFieldType = Microsoft.VisualBasic.FileIO.FieldType.Delimited
+                        sr.Delimiters = New String() {","}
+                        sr.HasFieldsEnclosedInQuotes = True '文字列が"で囲まれているか決定
+                        sr.TrimWhiteSpace = True 'フィールドの前後にある空白を削除するかどうか
 
-                    While (Not sr.EndOfData)
-                        Dim field() As String = sr.ReadFields()
-                        rec.Add(field)
-                    End While
-                    sr.Close()
+                        While (Not sr.EndOfData)
+                            Dim field() As String = sr.ReadFields()
+                            ' A data row with fewer than ten fields makes the whole file invalid
+                            ' before anything is deleted or inserted.
+                            If rec.Count > 0 AndAlso field.Length < 10 Then
+                                Throw New FormatException("項目が足りない行があります")
+                            End If
+                            rec.Add(field)
+                        End While
+                    End Using
                     'ステップ２：配列に格納されたCSVファイルをＤＢに書き込む
                     '進捗ダイアログを表示
                     ProgressBar1.Visible = True
@@ -44,16 +49,14 @@ Public Class CsvImport
                         'データをがす
                         Dim sqlStr As String = "delete from user_table"
                         If db_Query(sqlStr, True) = False Then
-                            Exit Sub
+                            Exit Try
                         End If
                     End If
                     Dim SQLStrHed As String = "user_id,user_name,card_id,user_address,user_telephone,group_name,user_enable,mail_address,mail_enable,message,bikou"
                     Dim SQLStrLine As String = ""
                     Dim SQLStr1bi As String = ""
                     Dim err As String = ""
-                    ' Starts at 1 so row 0, the header, is never inserted. A row with fewer than
-                    ' ten fields throws, ends the import in the Catch below, and leaves earlier
-                    ' rows inserted.
+                    ' Starts at 1 so row 0, the header, is never inserted.
                     For ii As Integer = 1 To rec.Count - 1
                         ProgressBar1.Value = ii
                         ' Doubling single quotes keeps each value inside its SQL string literal.

@@ -166,6 +166,7 @@ Public Class SettingsTests
                                                                 f.allsave.Checked = overwrite
                                                                 Ui.Reply("Yes")
                                                                 f.btnsave.PerformClick()
+                                                                f.btnBack.PerformClick()
                                                             End Sub)
                                     s.csv_btn.PerformClick()
                                 End Sub
@@ -173,9 +174,11 @@ Public Class SettingsTests
                                           import(s, {header, "u1,山田,AAAA,東京,03,本社,1,a@example.com,こんにちは,"}, False)
                                           Assert.Equal(2, s.user_list.Rows.Count)
                                           import(s, {header, "u2,鈴木,BBBB,,,本社,1,,,", "u2,佐藤,CCCC,,,本社,1,,,"}, True)
+                                          import(s, {header, "u3,田中,DDDD,,,本社,1,,,", "u4,高橋"}, True)
                                       End Sub)
                    Assert.Equal("保存しました。", Ui.Messages(1))
                    Assert.Contains("[佐藤]", Ui.Messages(3))
+                   Assert.StartsWith("有効なファイルではありません", Ui.Messages(5))
                    Assert.Equal({"鈴木"}, Members().Rows.Cast(Of DataRow).Select(Function(r) r("user_name")))
                End Sub)
     End Sub
