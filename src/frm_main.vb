@@ -76,6 +76,7 @@ Public Class frm_main
         If Not isDLLExists() Then
             MessageBox.Show("felicalib.dll がありません。", Me.Text)
             Application.Exit()
+            Exit Sub
         End If
 
         ' sleeptime1 is the polling interval in ms, converted from the ini string. If no reader
@@ -316,7 +317,7 @@ Public Class frm_main
                         End Try
 
                         Try '概況
-                            new_comment = json("description")("text").ToString.Replace("""", "").Replace("\n\n", "<br/>")
+                            new_comment = json("description")("text").ToString.Replace("""", "").Replace(vbLf & vbLf, "<br/>")
                         Catch ex As Exception
                         End Try
 
@@ -475,9 +476,9 @@ Public Class frm_main
         End If
 
         table = db_select(strsql)
-        ' An empty page leaves the previous buttons on screen, but offset keeps the advanced
-        ' value.
+        ' An empty page leaves the previous buttons on screen, and offset steps back to their page.
         If table.Rows.Count = 0 Then
+            If offset > 0 Then Me.offset = offset - next_count
         Else
             user_listpanel.Controls.Clear()
 
