@@ -93,6 +93,7 @@ Public Class entry
         Try
             If felicalib.Pasori_Connect() = False Then
                 MessageBox.Show("PaSoRi に接続できませんでした。", Me.Text)
+                Exit Sub
             End If
             ' card_id changes only when polling finds a card; otherwise the earlier text stays.
             If (felicalib.Polling()) Then
