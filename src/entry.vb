@@ -270,7 +270,7 @@ Public Class entry
     End Sub
 
 
-    Private Sub clodrbtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
+    Private Sub closebtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
         Me.Close()
 
     End Sub

@@ -140,7 +140,7 @@ Public Class frm_main
 
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles cardrd_time.Tick
+    Private Sub cardrd_time_Tick(sender As Object, e As EventArgs) Handles cardrd_time.Tick
         If felicalib.Polling() Then
             IDM = felicalib.getIDm
             ' An empty IDm after a successful poll is ignored.
@@ -518,7 +518,7 @@ Public Class frm_main
         End If
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         cardrd_time.Stop()
         Dim ret = user_settei.ShowDialog
         ' start_read reloads config and restarts card polling. If it is skipped, the timer stopped
@@ -528,7 +528,7 @@ Public Class frm_main
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button6.Click
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         cardrd_time.Stop()
         Dim ret = maneg.ShowDialog
         If ret Then

@@ -1,5 +1,5 @@
 Public Class grp_entry
-    Private Sub entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub grp_entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '初期値設定
         user_group.Text = ""
     End Sub
@@ -47,7 +47,7 @@ Public Class grp_entry
         End Try
     End Sub
 
-    Private Sub clodrbtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
+    Private Sub closebtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
         Me.Close()
     End Sub
 

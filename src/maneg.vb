@@ -2,7 +2,7 @@ Imports System.IO
 
 
 Public Class maneg
-    Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub maneg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ''日付指定

@@ -1,5 +1,5 @@
 Public Class password
-    Private Sub entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub password_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '初期値設定
         admin_pass.TabIndex = 0
         admin_pass.Text = ""

@@ -1,5 +1,5 @@
 Public Class triger_entry
-    Private Sub entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub triger_entry_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
         '画面初期設定 
         '''==========編集
@@ -82,7 +82,7 @@ Public Class triger_entry
         End Try
     End Sub
 
-    Private Sub clodrbtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
+    Private Sub closebtn_Click(sender As Object, e As EventArgs) Handles closebtn.Click
         Me.Close()
     End Sub
 
