@@ -6,10 +6,10 @@ Imports System.Net
 Public Class frm_main
     Public Shared Function PrevInstance() As Boolean
         '現在のプロセス名を取得し、同じプロセスがないか調べる
-        Dim myProcaName As String =
+        Dim myProcName As String =
         System.Diagnostics.Process.GetCurrentProcess.ProcessName
         ' The count includes this process, so more than one means another copy is running.
-        If System.Diagnostics.Process.GetProcessesByName(myProcaName).Length > 1 Then
+        If System.Diagnostics.Process.GetProcessesByName(myProcName).Length > 1 Then
             '2つ以上あった時
             Return True
         Else
@@ -28,7 +28,7 @@ Public Class frm_main
     Dim weather_area_id As String
 
     Dim IDM As String = ""
-    Dim time_1hour As Integer = 0
+    Dim time_1min As Integer = 0
     Dim html_flg As Integer = 0
 
     'ユーザー
@@ -177,7 +177,7 @@ Public Class frm_main
             Dim userid = table.Rows(0)("user_id").ToString
             Dim username = table.Rows(0)("user_name").ToString
             Dim usermail = table.Rows(0)("mail_address").ToString
-            Dim maile = table.Rows(0)("mail_enable").ToString
+            Dim mailenable = table.Rows(0)("mail_enable").ToString
             Dim message = table.Rows(0)("message").ToString
 
             ' The stamp type is whichever type button was selected last. bottun_set selects the
@@ -196,7 +196,7 @@ Public Class frm_main
                 err_txt = "履歴書き込み失敗"
             End If
             If mail_flg <> 0 Then
-                If maile = "1" And Not usermail = "" Then
+                If mailenable = "1" And Not usermail = "" Then
                     Dim write_txt = ""
                     write_txt = time & vbCrLf & username + "さん [" & torig & "]" & vbCrLf & vbCrLf & "このメールには」返信しないでください_制限"
                     Dim ret = mailsend(from_add, usermail, title, write_txt, host, port, user, pass, "", from_add)
@@ -246,11 +246,11 @@ Public Class frm_main
         hiduke_Label.Text = Format(DateTime.Now, "yyyy年MM月dd日")
         ' The counter goes up once per tick and wraps at 60. At the 1000 ms interval this
         ' refreshes the status icon and weather once every 60 seconds, starting on the first tick.
-        If time_1hour = 0 Then
+        If time_1min = 0 Then
             Dim txt = ""
-            Dim htmlflg As Integer
+            Dim inet_flg As Integer
             ' When offline, or when the area is "なし", txt stays empty and the browser is cleared.
-            If InternetGetConnectedState(htmlflg, 0) = True Then
+            If InternetGetConnectedState(inet_flg, 0) = True Then
                 PictureBox1.ImageLocation = ".\pict\inet_ok.png"
 
                 'weather
@@ -347,9 +347,9 @@ Public Class frm_main
             WebBrowser1.DocumentText = txt
             Me.Refresh()
         End If
-        time_1hour = time_1hour + 1
-        If time_1hour = 60 Then
-            time_1hour = 0
+        time_1min = time_1min + 1
+        If time_1min = 60 Then
+            time_1min = 0
         End If
     End Sub
 
@@ -429,10 +429,10 @@ Public Class frm_main
         For n = 0 To table.Rows.Count - 1
             userbtn(n) = New System.Windows.Forms.Button
             Dim nameTxt = table.Rows(n)("bottun_name").ToString
-            Dim numb = table.Rows(n)("discription").ToString
+            Dim descriptionTxt = table.Rows(n)("discription").ToString
             With userbtn(n)
                 .Name = "Button" + n.ToString()
-                .Tag = numb
+                .Tag = descriptionTxt
                 .Text = nameTxt
                 .Font = New Font("Meiryo UI", 18)
                 .Size = New Size(260, 90)
@@ -487,12 +487,12 @@ Public Class frm_main
             ReDim userbtn(table.Rows.Count)
             For n = 0 To table.Rows.Count - 1
                 userbtn(n) = New System.Windows.Forms.Button
-                Dim username = table.Rows(n)("user_id").ToString
-                Dim Usernametxt = table.Rows(n)("user_name").ToString
+                Dim userid = table.Rows(n)("user_id").ToString
+                Dim username = table.Rows(n)("user_name").ToString
                 With userbtn(n)
                     .Name = "Button" + n.ToString()
-                    .Tag = username
-                    .Text = username + vbCrLf + Usernametxt
+                    .Tag = userid
+                    .Text = userid + vbCrLf + username
                     .Font = New Font("Meiryo UI", 18)
                     .Size = New Size(280, 80)
                     .BackColor = System.Drawing.Color.LightGray
