@@ -361,7 +361,6 @@ Public Class frm_main
         If json_parse IsNot Nothing Then
             write_txt = json_parse.ToString()
         End If
-        write_txt = write_txt
         Return write_txt
     End Function
 
@@ -541,7 +540,7 @@ Public Class frm_main
     End Sub
 
     Private Sub PictureBox2_Click(sender As Object, e As EventArgs) Handles PictureBox2.Click
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(".\manual.pdf")
+        System.Diagnostics.Process.Start(".\manual.pdf")
 
     End Sub
 
